@@ -1,0 +1,138 @@
+''' <summary>The jobs on stored systems, each run from frmLogin as the program shows it.</summary>
+Public Class RegistryJobsTests
+
+    Public Sub New()
+        FreshRegistry()
+    End Sub
+
+    <Fact>
+    Public Sub StartCreatesTheSystemsKeyThenListsEachStoredSystem()
+        Dim registryFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FendaBex.exe") & """") With {.UseShellExecute = False}
+        start.EnvironmentVariables("MONO_REGISTRY_PATH") = registryFolder
+        Dim systemsFolder As String = IO.Path.Combine(registryFolder, "LocalMachine", "software", "tellerio", "systems")
+        Using program As Process = Process.Start(start)
+            Dim waited As Stopwatch = Stopwatch.StartNew()
+            Do Until IO.Directory.Exists(systemsFolder) OrElse program.HasExited OrElse waited.Elapsed.TotalSeconds > 60
+                Threading.Thread.Sleep(100)
+            Loop
+            Dim running As Boolean = Not program.HasExited
+            If running Then program.Kill()
+            Assert.True(running)
+            Assert.True(IO.Directory.Exists(systemsFolder))
+        End Using
+        IO.Directory.Delete(registryFolder, True)
+
+        Using login As frmLogin = ShowLogin()
+            Assert.Equal(0, login.dgvLoginSystems.Rows.Count)
+        End Using
+        Store("Prod", "Production box", "PRD", "db1")
+        Using login As frmLogin = ShowLogin()
+            Dim grid As DataGridView = login.dgvLoginSystems
+            Assert.Equal({"Description", "System Description", "SID", "Server/IP Address"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText))
+            Assert.Equal(1, grid.Rows.Count)
+            Assert.Equal({"Prod", "Production box", "PRD", "db1"}, RowValues(grid, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreateItemAddStoresTheSystemAndTheGridShowsIt()
+        Using login As frmLogin = ShowLogin()
+            WhenShown("New Entry", Sub(dialog)
+                                       Fill(dialog, "Prod", "Production box", "PRD", "db1")
+                                       Click(dialog, "btnAdd")
+                                   End Sub)
+            Click(login, "btnSysCreateItem")
+            Assert.Equal({"Prod", "Production box", "PRD", "db1"}, Stored("PRD"))
+            Assert.Equal({"Prod", "Production box", "PRD", "db1"}, RowValues(login.dgvLoginSystems, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreateItemRefusesASystemIdThatIsStoredAlready()
+        Store("Prod", "Production box", "PRD", "db1")
+        Dim message As String = Nothing
+        Dim sidColor As Color
+        Using login As frmLogin = ShowLogin()
+            WhenShown("Redundancy Error!", Sub(box)
+                                               message = MessageText(box)
+                                               Press(box, "OK")
+                                           End Sub)
+            WhenShown("New Entry", Sub(dialog)
+                                       Fill(dialog, "Other", "Other box", "PRD", "db2")
+                                       Click(dialog, "btnAdd")
+                                       sidColor = Find(Of TextBox)(dialog, "txtSID").BackColor
+                                       Click(dialog, "btnCancel")
+                                   End Sub)
+            Click(login, "btnSysCreateItem")
+            Assert.Equal("'System Id' (PRD) you entered already exists. Please try with different 'System Id'.", message)
+            Assert.Equal(Color.Yellow, sidColor)
+            Assert.Equal({"Prod", "Production box", "PRD", "db1"}, Stored("PRD"))
+            Assert.Equal(1, login.dgvLoginSystems.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreateItemCancelClearsTheFieldsAndStoresNothing()
+        Using login As frmLogin = ShowLogin()
+            Dim dialog As Form = Nothing
+            WhenShown("New Entry", Sub(shown)
+                                       dialog = shown
+                                       Fill(shown, "Prod", "Production box", "PRD", "db1")
+                                       Click(shown, "btnCancel")
+                                   End Sub)
+            Click(login, "btnSysCreateItem")
+            Assert.False(dialog.Visible)
+            Assert.Equal("", Find(Of TextBox)(dialog, "txtSID").Text)
+            Assert.Null(Stored("PRD"))
+            Assert.Empty(Registry.LocalMachine.OpenSubKey(SystemsKey).GetSubKeyNames())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangeItemOverwritesTheSelectedSystem()
+        Store("Prod", "Production box", "PRD", "db1")
+        Store("Test", "Test box", "TST", "db2")
+        Dim shownValues As String() = Nothing, sidEnabled As Boolean = True
+        Using login As frmLogin = ShowLogin()
+            Dim grid As DataGridView = login.dgvLoginSystems
+            Dim row As Integer = If(CStr(grid.Rows(0).Cells(2).Value) = "TST", 0, 1)
+            grid.CurrentCell = grid.Rows(row).Cells(2)
+            WhenShown("Change Entry", Sub(dialog)
+                                          shownValues = {"txtDescription", "txtSysDescription", "txtSID", "txtServerIPAddress"}.Select(Function(name) Find(Of TextBox)(dialog, name).Text).ToArray()
+                                          sidEnabled = Find(Of TextBox)(dialog, "txtSID").Enabled
+                                          Find(Of TextBox)(dialog, "txtDescription").Text = "Quality"
+                                          Find(Of TextBox)(dialog, "txtServerIPAddress").Text = "db3"
+                                          Click(dialog, "btnAdd")
+                                      End Sub)
+            Click(login, "btnSysChangeItem")
+            Assert.Equal({"Test", "Test box", "TST", "db2"}, shownValues)
+            Assert.False(sidEnabled)
+            Assert.Equal({"Quality", "Test box", "TST", "db3"}, Stored("TST"))
+            Assert.Equal({"Prod", "Production box", "PRD", "db1"}, Stored("PRD"))
+            Assert.Contains(grid.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = "Quality" AndAlso CStr(r.Cells(3).Value) = "db3")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteItemRemovesTheSelectedSystemOnlyOnYes()
+        Store("Prod", "Production box", "PRD", "db1")
+        Dim message As String = Nothing
+        Using login As frmLogin = ShowLogin()
+            WhenShown("TELLERIO Login API", Sub(box)
+                                                message = MessageText(box)
+                                                Press(box, "No")
+                                            End Sub)
+            Click(login, "btnSysDeleteItem")
+            Assert.Equal("Are you sure to delete?", message)
+            Assert.NotNull(Stored("PRD"))
+            Assert.Equal(1, login.dgvLoginSystems.Rows.Count)
+
+            WhenShown("TELLERIO Login API", Sub(box) Press(box, "Yes"))
+            Click(login, "btnSysDeleteItem")
+            Assert.Null(Stored("PRD"))
+            Assert.Equal(0, login.dgvLoginSystems.Rows.Count)
+        End Using
+    End Sub
+
+End Class
