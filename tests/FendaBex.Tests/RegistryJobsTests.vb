@@ -7,11 +7,8 @@ Public Class RegistryJobsTests
 
     <Fact>
     Public Sub StartCreatesTheSystemsKeyThenListsEachStoredSystem()
-        Dim registryFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FendaBex.exe") & """") With {.UseShellExecute = False}
-        start.EnvironmentVariables("MONO_REGISTRY_PATH") = registryFolder
-        Dim systemsFolder As String = IO.Path.Combine(registryFolder, "LocalMachine", "software", "tellerio", "systems")
-        Using program As Process = Process.Start(start)
+        Using program As Process = StartWithOwnRegistry("FendaBex.exe")
+            Dim systemsFolder As String = IO.Path.Combine(program.StartInfo.EnvironmentVariables("MONO_REGISTRY_PATH"), "LocalMachine", "software", "tellerio", "systems")
             Dim waited As Stopwatch = Stopwatch.StartNew()
             Do Until IO.Directory.Exists(systemsFolder) OrElse program.HasExited OrElse waited.Elapsed.TotalSeconds > 60
                 Threading.Thread.Sleep(100)
@@ -21,7 +18,6 @@ Public Class RegistryJobsTests
             Assert.True(running)
             Assert.True(IO.Directory.Exists(systemsFolder))
         End Using
-        IO.Directory.Delete(registryFolder, True)
 
         Using login As frmLogin = ShowLogin()
             Assert.Equal(0, login.dgvLoginSystems.Rows.Count)
@@ -88,6 +84,44 @@ Public Class RegistryJobsTests
             Assert.Empty(Registry.LocalMachine.OpenSubKey(SystemsKey).GetSubKeyNames())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Runs in a process of its own (see Program), so that the error image is found below
+    ''' Application.StartupPath as it is when the program starts.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateItemNamesTheFirstEmptyFieldInFormOrderAndStoresNothing()
+        Using run As Process = StartWithOwnRegistry("FendaBex.Tests.exe")
+            Dim seen As String = run.StandardOutput.ReadToEnd()
+            Assert.Equal("Please enter 'Description'.|image shown|nothing stored|Please enter 'System Id'.|image shown|nothing stored|Prod,Production box,PRD,db1", seen.Trim())
+        End Using
+    End Sub
+
+    ''' <summary>Leaves fields empty one after another, then fills them; says what it saw.</summary>
+    Public Shared Function EmptyFields() As String
+        Dim seen As New List(Of String)
+        Using login As frmLogin = ShowLogin()
+            WhenShown("New Entry", Sub(dialog)
+                                       Dim errorText As Label = Find(Of Label)(dialog, "lblErr1")
+                                       Dim errorImage As PictureBox = Find(Of PictureBox)(dialog, "picBoxError")
+                                       Dim addAndSee As Action = Sub()
+                                                                     Click(dialog, "btnAdd")
+                                                                     seen.Add(If(errorText.Visible, errorText.Text, "no message"))
+                                                                     If errorImage.Visible AndAlso errorImage.Image IsNot Nothing Then seen.Add("image shown")
+                                                                     If Registry.LocalMachine.OpenSubKey(SystemsKey).SubKeyCount = 0 Then seen.Add("nothing stored")
+                                                                 End Sub
+                                       Fill(dialog, "", "Production box", "", "db1")
+                                       addAndSee()
+                                       Find(Of TextBox)(dialog, "txtDescription").Text = "Prod"
+                                       addAndSee()
+                                       Find(Of TextBox)(dialog, "txtSID").Text = "PRD"
+                                       Click(dialog, "btnAdd")
+                                   End Sub)
+            Click(login, "btnSysCreateItem")
+        End Using
+        seen.Add(String.Join(",", If(Stored("PRD"), {"not stored"})))
+        Return String.Join("|", seen)
+    End Function
 
     <Fact>
     Public Sub ChangeItemOverwritesTheSelectedSystem()

@@ -24,6 +24,13 @@ Module Ui
         End Using
     End Sub
 
+    ''' <summary>Starts exeName from the test output folder with mono, on a registry folder of its own.</summary>
+    Function StartWithOwnRegistry(exeName As String) As Process
+        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exeName) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        start.EnvironmentVariables("MONO_REGISTRY_PATH") = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Return Process.Start(start)
+    End Function
+
     Sub Store(description As String, sysDescription As String, sid As String, server As String)
         Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(SystemsKey & "\" & sid)
             key.SetValue("Description", description)
