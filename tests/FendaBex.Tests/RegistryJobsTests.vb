@@ -47,13 +47,9 @@ Public Class RegistryJobsTests
     <Fact>
     Public Sub CreateItemRefusesASystemIdThatIsStoredAlready()
         Store("Prod", "Production box", "PRD", "db1")
-        Dim message As String = Nothing
         Dim sidColor As Color
         Using login As frmLogin = ShowLogin()
-            WhenShown("Redundancy Error!", Sub(box)
-                                               message = MessageText(box)
-                                               Press(box, "OK")
-                                           End Sub)
+            Dim said As List(Of String) = Answer("Redundancy Error!", "OK")
             WhenShown("New Entry", Sub(dialog)
                                        Fill(dialog, "Other", "Other box", "PRD", "db2")
                                        Click(dialog, "btnAdd")
@@ -61,7 +57,7 @@ Public Class RegistryJobsTests
                                        Click(dialog, "btnCancel")
                                    End Sub)
             Click(login, "btnSysCreateItem")
-            Assert.Equal("'System Id' (PRD) you entered already exists. Please try with different 'System Id'.", message)
+            Assert.Equal({"'System Id' (PRD) you entered already exists. Please try with different 'System Id'."}, said)
             Assert.Equal(Color.Yellow, sidColor)
             Assert.Equal({"Prod", "Production box", "PRD", "db1"}, Stored("PRD"))
             Assert.Equal(1, login.dgvLoginSystems.Rows.Count)
@@ -151,18 +147,14 @@ Public Class RegistryJobsTests
     <Fact>
     Public Sub DeleteItemRemovesTheSelectedSystemOnlyOnYes()
         Store("Prod", "Production box", "PRD", "db1")
-        Dim message As String = Nothing
         Using login As frmLogin = ShowLogin()
-            WhenShown("TELLERIO Login API", Sub(box)
-                                                message = MessageText(box)
-                                                Press(box, "No")
-                                            End Sub)
+            Dim said As List(Of String) = Answer("TELLERIO Login API", "No")
             Click(login, "btnSysDeleteItem")
-            Assert.Equal("Are you sure to delete?", message)
+            Assert.Equal({"Are you sure to delete?"}, said)
             Assert.NotNull(Stored("PRD"))
             Assert.Equal(1, login.dgvLoginSystems.Rows.Count)
 
-            WhenShown("TELLERIO Login API", Sub(box) Press(box, "Yes"))
+            Answer("TELLERIO Login API", "Yes")
             Click(login, "btnSysDeleteItem")
             Assert.Null(Stored("PRD"))
             Assert.Equal(0, login.dgvLoginSystems.Rows.Count)

@@ -86,14 +86,17 @@ Module Ui
         timer.Start()
     End Sub
 
-    ''' <summary>The text of a message box, as Mono's message box form holds it.</summary>
-    Function MessageText(box As Form) As String
-        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+    ''' <summary>
+    ''' Once a message box titled title opens, adds its text (as Mono's message box form holds it)
+    ''' to the list returned and presses the button captioned caption.
+    ''' </summary>
+    Function Answer(title As String, caption As String) As List(Of String)
+        Dim said As New List(Of String)
+        WhenShown(title, Sub(box)
+                             said.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                             box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
+                         End Sub)
+        Return said
     End Function
-
-    ''' <summary>Presses the button captioned caption on a message box.</summary>
-    Sub Press(box As Form, caption As String)
-        box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
-    End Sub
 
 End Module
