@@ -7,6 +7,7 @@
 Module Program
 
     Const PreLogin As Byte = &H12, Login7 As Byte = &H10, Reply As Byte = &H4
+    Const ServerName As String = "SqlServerStub"
 
     Sub Main(args As String())
         Dim listener As New TcpListener(IPAddress.Loopback, CInt(args(0)))
@@ -88,12 +89,11 @@ Module Program
     Function LoginAck() As Byte()
         Dim token As New MemoryStream()
         Dim body As New BinaryWriter(token, Encoding.Unicode)
-        Dim name As String = "SqlServerStub"
         body.Write(CByte(&HAD))
-        body.Write(CUShort(1 + 4 + 1 + name.Length * 2 + 4))
+        body.Write(CUShort(1 + 4 + 1 + ServerName.Length * 2 + 4))
         body.Write(CByte(1))
         body.Write(New Byte() {&H74, 0, 0, 4})
-        WriteBVarChar(body, name)
+        WriteBVarChar(body, ServerName)
         body.Write(New Byte() {15, 0, &H7, &HD0})
         WriteDone(body, 0)
         Return token.ToArray()
@@ -103,15 +103,14 @@ Module Program
         Dim token As New MemoryStream()
         Dim body As New BinaryWriter(token, Encoding.Unicode)
         Dim text As String = "Login failed for user '" & user & "'."
-        Dim server As String = "SqlServerStub"
         body.Write(CByte(&HAA))
-        body.Write(CUShort(4 + 1 + 1 + 2 + text.Length * 2 + 1 + server.Length * 2 + 1 + 4))
+        body.Write(CUShort(4 + 1 + 1 + 2 + text.Length * 2 + 1 + ServerName.Length * 2 + 1 + 4))
         body.Write(18456)
         body.Write(CByte(1))
         body.Write(CByte(14))
         body.Write(CUShort(text.Length))
         body.Write(Encoding.Unicode.GetBytes(text))
-        WriteBVarChar(body, server)
+        WriteBVarChar(body, ServerName)
         WriteBVarChar(body, "")
         body.Write(0)
         WriteDone(body, 2)

@@ -30,13 +30,14 @@ Public Class LoginTests
         free.Start()
         Dim port As Integer = DirectCast(free.LocalEndpoint, IPEndPoint).Port
         free.Stop()
+        Dim server As String = "127.0.0.1," & port
         Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SqlServerStub.exe")
         Using stub As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} sa ""{2}""", exe, port, password)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Try
                 stub.StandardOutput.ReadLine()
-                Store("Prod", "Production box", "PRD", "127.0.0.1," & port)
+                Store("Prod", "Production box", "PRD", server)
                 Using login As frmLogin = ShowLogin()
-                    check("127.0.0.1," & port, login)
+                    check(server, login)
                 End Using
             Finally
                 stub.Kill()

@@ -5,7 +5,6 @@
 Module Program
 
     Sub Main()
-        FreshRegistry()
         Console.WriteLine(RegistryJobsTests.EmptyFields())
     End Sub
 
