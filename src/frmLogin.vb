@@ -151,7 +151,7 @@ Public Class frmLogin
             Next
 
 
-            connString = "Server=" & ServerName & ";uid=sa;pwd=<password>"
+            connString = "Server=" & ServerName & ";uid=" & My.Settings.SqlUserId & ";pwd=" & My.Settings.SqlPassword
             SQLStatus = False
 
 

@@ -43,6 +43,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("sa")> _
+        Public ReadOnly Property SqlUserId() As String
+            Get
+                Return CType(Me("SqlUserId"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("<password>")> _
+        Public ReadOnly Property SqlPassword() As String
+            Get
+                Return CType(Me("SqlPassword"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -5,13 +5,22 @@ Public Class LoginTests
         FreshRegistry()
     End Sub
 
+    ''' <summary>With the password that the settings hold by default, then with one set in them.</summary>
     <Fact>
-    Public Sub LoginWithTheCodesOwnPasswordShowsTheRedirectAndHidesTheBar()
-        LoginAgainstStub("<password>", Sub(server, login)
-                                           Assert.Equal("You are now redirected to User Login page.", PressLogin(login, "Success"))
-                                           Assert.False(Find(Of ProgressBar)(login, "prgsBar").Visible)
-                                           Assert.False(Find(Of Label)(login, "Label1").Visible)
-                                       End Sub)
+    Public Sub LoginWithTheSetPasswordShowsTheRedirectAndHidesTheBar()
+        Dim loggedIn As Action(Of String, frmLogin) = Sub(server, login)
+                                                          Assert.Equal("You are now redirected to User Login page.", PressLogin(login, "Success"))
+                                                          Assert.False(Find(Of ProgressBar)(login, "prgsBar").Visible)
+                                                          Assert.False(Find(Of Label)(login, "Label1").Visible)
+                                                      End Sub
+        LoginAgainstStub("<password>", loggedIn)
+        Dim settings = DirectCast(GetType(frmLogin).Assembly.GetType("FendaBex.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("SqlPassword") = "set for the tests"
+        Try
+            LoginAgainstStub("set for the tests", loggedIn)
+        Finally
+            settings.Reload()
+        End Try
     End Sub
 
     <Fact>
