@@ -92,13 +92,13 @@ Public Class frmLogin
             With frmCI
                 .Text = "Change Entry"
                 .btnAdd.Text = "&Change"
-                .txtDescription.Text = dgvLoginSystems.SelectedCells(0).Value.ToString
-                .txtSysDescription.Text = dgvLoginSystems.SelectedCells(1).Value.ToString
-                .txtSID.Text = dgvLoginSystems.SelectedCells(2).Value.ToString
+                .txtDescription.Text = dgvLoginSystems.SelectedRows(0).Cells(0).Value.ToString
+                .txtSysDescription.Text = dgvLoginSystems.SelectedRows(0).Cells(1).Value.ToString
+                .txtSID.Text = dgvLoginSystems.SelectedRows(0).Cells(2).Value.ToString
                 ' SID stays fixed on change because it doubles as the subkey name.
                 .txtSID.Enabled = False
                 .txtSID.BackColor = Color.White
-                .txtServerIPAddress.Text = dgvLoginSystems.SelectedCells(3).Value.ToString
+                .txtServerIPAddress.Text = dgvLoginSystems.SelectedRows(0).Cells(3).Value.ToString
                 .ShowDialog()
             End With
 
@@ -119,7 +119,7 @@ Public Class frmLogin
                 regKey = Registry.LocalMachine.OpenSubKey("Software\TELLERIO\Systems\", True)
                 ' The SID value is used as the subkey name, so an entry is found only when its key
                 ' is named after its SID.
-                regKey.DeleteSubKey(dgvLoginSystems.SelectedCells(2).Value.ToString)
+                regKey.DeleteSubKey(dgvLoginSystems.SelectedRows(0).Cells(2).Value.ToString)
                 regKey.Close()
                 Call retrieveKeys()
             End If
