@@ -39,8 +39,9 @@ Public Class frmCreateItem
                         Dim subkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\TELLERIO\Systems\" & subkeyName, True)
                         ' Each subkey is expected to hold an SID value; without one, ToString is
                         ' called on Nothing and throws.
-                        If txtSID.Text = subkey.GetValue("SID").ToString() Then
+                        If String.Equals(txtSID.Text, subkey.GetValue("SID").ToString(), StringComparison.OrdinalIgnoreCase) Then
                             isExisting = True
+                            subkey.Close()
                             Exit For
                         End If
                         subkey.Close()

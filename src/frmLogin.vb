@@ -9,7 +9,7 @@ Public Class frmLogin
             regKey = Registry.LocalMachine.OpenSubKey("Software", True)
             ' Makes sure the Systems key exists, so retrieveKeys can open it and show no rows on
             ' first run instead of failing on a missing key.
-            regKey.CreateSubKey("TELLERIO\Systems\")
+            regKey.CreateSubKey("TELLERIO\Systems\").Close()
             regKey.Close()
 
             Call retrieveKeys()
@@ -177,6 +177,7 @@ Public Class frmLogin
                 Label1.Visible = False
                 Call goToUserLogin()
             End If
+            sqlconn.Close()
 
 
         Catch ex As Exception
