@@ -111,11 +111,9 @@ Public Class frmLogin
         Dim regKey As RegistryKey
         Dim askResponce As New DialogResult
         Try
-            askResponce = 0
             askResponce = MsgBox("Are you sure to delete?", MsgBoxStyle.YesNo, "TELLERIO Login API")
 
-            ' 6 is the Yes result.
-            If askResponce = 6 Then
+            If askResponce = DialogResult.Yes Then
                 regKey = Registry.LocalMachine.OpenSubKey("Software\TELLERIO\Systems\", True)
                 ' The SID value is used as the subkey name, so an entry is found only when its key
                 ' is named after its SID.
