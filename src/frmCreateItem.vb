@@ -104,25 +104,25 @@ Public Class frmCreateItem
                 picBoxError.Show()
                 lblErr1.Show()
                 picBoxError.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Image", "ErrorImage.jpg"))
-                lblErr1.Text = "Please enter " & ("'Description'") & "."
+                lblErr1.Text = "Please enter 'Description'."
                 Return False
             ElseIf txtSysDescription.Text = "" Then
                 picBoxError.Show()
                 lblErr1.Show()
                 picBoxError.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Image", "ErrorImage.jpg"))
-                lblErr1.Text = "Please enter " & ("'System Description'") & "."
+                lblErr1.Text = "Please enter 'System Description'."
                 Return False
             ElseIf txtSID.Text = "" Then
                 picBoxError.Show()
                 lblErr1.Show()
                 picBoxError.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Image", "ErrorImage.jpg"))
-                lblErr1.Text = "Please enter " & ("'System Id'") & "."
+                lblErr1.Text = "Please enter 'System Id'."
                 Return False
             ElseIf txtServerIPAddress.Text = "" Then
                 picBoxError.Show()
                 lblErr1.Show()
                 picBoxError.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Image", "ErrorImage.jpg"))
-                lblErr1.Text = "Please enter " & ("'Server/IP Address'") & "."
+                lblErr1.Text = "Please enter 'Server/IP Address'."
                 Return False
             End If
             Return True
