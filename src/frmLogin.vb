@@ -131,7 +131,6 @@ Public Class frmLogin
         ' showing the error box.
         Dim ServerName As String = dgvLoginSystems.SelectedRows(0).Cells(3).Value.ToString
         Dim sqlconn As SqlClient.SqlConnection
-        Dim SQLStatus As Boolean
         Dim connString As String
         Dim i As Integer
 
@@ -150,7 +149,6 @@ Public Class frmLogin
 
 
             connString = "Server=" & ServerName & ";uid=" & My.Settings.SqlUserId & ";pwd=" & My.Settings.SqlPassword
-            SQLStatus = False
 
 
             sqlconn = New SqlClient.SqlConnection(connString)
@@ -170,7 +168,6 @@ Public Class frmLogin
             Next
 
             If sqlconn.State = ConnectionState.Open Then
-                SQLStatus = True
                 prgsBar.Visible = False
                 Label1.Visible = False
                 Call goToUserLogin()
